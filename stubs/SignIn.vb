@@ -18,7 +18,7 @@ Public Class SignIn
     Public Sub ProcessRequest(ByVal context As HttpContext) Implements IHttpHandler.ProcessRequest
         Dim Request As HttpRequest = context.Request
         Dim Session As HttpSessionState = context.Session
-        Dim DialogUrl As String
+        Dim DialogUrl As String = ""
 
         Dim objConnection As OleDbConnection = New OleDbConnection("Provider=SQLNCLI11;" + ConfigurationManager.ConnectionStrings("PasswordstateConnectionString").ConnectionString)
         objConnection.Open()
@@ -28,11 +28,11 @@ Public Class SignIn
         If Request("PasswordID") <> "" Then
             Found = FillSession(Session, objConnection, "SELECT Passwords.PasswordID, Passwords.Title, Passwords.LinkID, PasswordLists.PasswordListID, PasswordLists.PasswordList FROM [Passwords] INNER JOIN [PasswordLists] ON PasswordLists.PasswordListID = Passwords.PasswordListID WHERE (Passwords.PasswordID = ?)", Request("PasswordID"), "PasswordID", "Title", "LinkID", "PasswordListID", "PasswordList")
             DialogUrl = "/passwords/documents/adddocument.aspx?PasswordListDocument=False"
-        Else
+        ElseIf Request("PasswordListID") <> "" Then
             Found = FillSession(Session, objConnection, "SELECT PasswordListID, PasswordList FROM [PasswordLists] WHERE (PasswordListID = ?)", Request("PasswordListID"), "PasswordListID", "PasswordList")
             DialogUrl = "/passwords/documents/adddocument.aspx?PasswordListDocument=True&Folder=" & HttpUtility.UrlEncode(Request("Folder"))
         End If
-        FillSession(Session, objConnection, "SELECT AllowedDocumentTypes, MaxDocumentSize FROM [SystemSettings] WHERE (1 = ?)", 1, "AllowedDocumentTypes", "MaxDocumentSize")
+        FillSession(Session, objConnection, "SELECT AllowedDocumentTypes, MaxDocumentSize FROM [SystemSettings]", Nothing, "AllowedDocumentTypes", "MaxDocumentSize")
         objConnection.Dispose()
 
         If Not Found Then
@@ -52,10 +52,11 @@ Public Class SignIn
             "</script></body></html>")
     End Sub
 
-    ' Copies the named columns of the row that the query finds into the session, DBNull as "".
+    ' Copies the named columns of the row that the query finds (for ID, when there is one) into the
+    ' session, DBNull as "".
     Private Function FillSession(ByVal Session As HttpSessionState, ByVal objConnection As OleDbConnection, ByVal Query As String, ByVal ID As Object, ByVal ParamArray Names As String()) As Boolean
         Dim objCommand As OleDbCommand = New OleDbCommand(Query, objConnection)
-        objCommand.Parameters.AddWithValue("ID", ID)
+        If ID IsNot Nothing Then objCommand.Parameters.AddWithValue("ID", ID)
         Dim objDataReader As OleDbDataReader = objCommand.ExecuteReader
         Dim Found As Boolean = objDataReader.Read
         If Found Then
