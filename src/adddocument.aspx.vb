@@ -83,7 +83,7 @@ Partial Class passwords_documents_adddocument
 
                     ' With a LinkID, each file is stored once for every password sharing that
                     ' link, and each copy is counted. One file on three linked passwords adds 3.
-                    If LinkID.Text.ToString <> "" Then
+                    If LinkID.Text <> "" Then
 
                         Dim PasswordList As String = ""
                         Dim Query As String = ""
@@ -101,7 +101,7 @@ Partial Class passwords_documents_adddocument
                         objCommand = New OleDbCommand(Query, objConnection)
                         ' OLE DB binds parameters by position to the ? placeholder, so the name
                         ' given here plays no part in matching.
-                        objCommand.Parameters.AddWithValue("LinkID", LinkID.Text.ToString)
+                        objCommand.Parameters.AddWithValue("LinkID", LinkID.Text)
 
                         Dim objDataReader As OleDbDataReader = objCommand.ExecuteReader
 
@@ -137,7 +137,7 @@ Partial Class passwords_documents_adddocument
             If DocumentTypeAllowed = True Then
                 If FileSize <> "0" Then
                     Dim strScript As String = "CloseAndRebind('Document successfully added.');"
-                    ScriptManager.RegisterStartupScript(Me, Me.GetType(), "CloseWindow", strScript.ToString, True)
+                    ScriptManager.RegisterStartupScript(Me, Me.GetType(), "CloseWindow", strScript, True)
                 End If
             End If
 
@@ -192,7 +192,7 @@ Partial Class passwords_documents_adddocument
 
             If DocumentTypeAllowed = True Then
                 Dim strScript As String = "CloseAndRebind('Document successfully added.');"
-                ScriptManager.RegisterStartupScript(Me, Me.GetType(), "CloseWindow", strScript.ToString, True)
+                ScriptManager.RegisterStartupScript(Me, Me.GetType(), "CloseWindow", strScript, True)
             End If
 
         Else
