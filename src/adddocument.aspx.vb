@@ -67,12 +67,12 @@ Partial Class passwords_documents_adddocument
             File.InputStream.Read(objData, 0, File.InputStream.Length)
             FileSize = File.ContentLength.ToString
 
-            Dim FileSizeInt As Double = 0
-            FileSizeInt = Passwordstate.Common.ConvertBytes(FileSize, Passwordstate.convTo.Megabytes)
+            Dim FileSizeMB As Double = 0
+            FileSizeMB = Passwordstate.Common.ConvertBytes(FileSize, Passwordstate.convTo.Megabytes)
 
             ' Check if their administration allows for a max upload file size; -> 0 = no max file size
             If Session("MaxDocumentSize") <> "0" Then
-                If FileSizeInt > Session("MaxDocumentSize") Then
+                If FileSizeMB > Session("MaxDocumentSize") Then
                     DocumentTypeAllowed = False
                     RadAjaxManager1.Alert("Maximum Allowed File Size of " & Session("MaxDocumentSize") & "MB Exceeded, preventing uploading of this document.")
                 End If
@@ -163,12 +163,12 @@ Partial Class passwords_documents_adddocument
             File.InputStream.Read(objData, 0, File.InputStream.Length)
             FileSize = File.ContentLength.ToString
 
-            Dim FileSizeInt As Double = 0
-            FileSizeInt = Passwordstate.Common.ConvertBytes(FileSize, Passwordstate.convTo.Megabytes)
+            Dim FileSizeMB As Double = 0
+            FileSizeMB = Passwordstate.Common.ConvertBytes(FileSize, Passwordstate.convTo.Megabytes)
 
             ' Check if their administration allows for a max upload file size; -> 0 = no max file size
             If Session("MaxDocumentSize") <> "0" Then
-                If FileSizeInt > Session("MaxDocumentSize") Then
+                If FileSizeMB > Session("MaxDocumentSize") Then
                     DocumentTypeAllowed = False
                     RadAjaxManager1.Alert("Maximum Allowed File Size of " & Session("MaxDocumentSize") & "MB Exceeded, preventing uploading of this document.")
                 End If
